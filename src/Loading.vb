@@ -13,7 +13,7 @@ Public Class Loading
     End Sub
 
     Private Sub Loading_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        WebCl.DownloadFileAsync(New Uri("http://203.0.113.10/multitools/ps3/ps3-menu.dll"), ".\ps3-menu.dll")
+        WebCl.DownloadFileAsync(New Uri(ConfigurationManager.AppSettings("ServerAddress") & "multitools/ps3/ps3-menu.dll"), ".\ps3-menu.dll")
     End Sub
 
 End Class

@@ -28,7 +28,7 @@ Public Class MainWindow
             Process.Start("format.exe")
         Else
             If MsgBox("format.exe could not be found! You can download it by clicking OK, otherwise click Cancel.", MsgBoxStyle.OkCancel, "Formatter not found") = MsgBoxResult.Ok Then
-                wc.DownloadFileAsync(New Uri("http://203.0.113.10/format.exe"), "format.exe")
+                wc.DownloadFileAsync(New Uri(ConfigurationManager.AppSettings("ServerAddress") & "format.exe"), "format.exe")
             End If
         End If
     End Sub
