@@ -4,6 +4,11 @@ Public Class Loading
     Private WithEvents WebCl As New WebClient
 
     Private Sub WebCl_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles WebCl.DownloadFileCompleted
+        If e.Error IsNot Nothing Then
+            MsgBox("The PS3 Live Menu could not be downloaded: " & e.Error.Message, MsgBoxStyle.Critical, "Download failed")
+            Me.Close()
+            Return
+        End If
         MainWindow.Show()
         Me.Hide()
     End Sub

@@ -14,6 +14,20 @@ Public Class ProgramTests
             Assert.False(run.Ui(Function() run.Loading.Visible))
             Assert.Equal(New String() {"Homebrews", "Windows Tools"}, run.Ui(Function() main.MenuS1.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray()))
         End Using
+
+        ' With the server unreachable, the failed download is told and the program ends without its main window.
+        Dim proxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New UnreachableProxy()
+        Try
+            Using run As New ProgramRun()
+                Dim message = run.MessageBox("Download failed")
+                Assert.Null(run.OpenForm(Function(f) TypeOf f Is MainWindow))
+                run.Ui(Sub() message.DialogResult = DialogResult.OK)
+                Assert.True(run.Ended.Wait(10000))
+            End Using
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
     End Sub
 
     <Fact>
@@ -66,6 +80,21 @@ Public Class ProgramTests
             Assert.True(run.Ended.Wait(10000))
         End Using
     End Sub
+
+    ' Sends every download through a port on this machine that nothing listens on.
+    Private Class UnreachableProxy
+        Implements Net.IWebProxy
+
+        Public Property Credentials As Net.ICredentials Implements Net.IWebProxy.Credentials
+
+        Public Function GetProxy(destination As Uri) As Uri Implements Net.IWebProxy.GetProxy
+            Return New Uri("http://127.0.0.1:1/")
+        End Function
+
+        Public Function IsBypassed(host As Uri) As Boolean Implements Net.IWebProxy.IsBypassed
+            Return False
+        End Function
+    End Class
 
     Private Shared Function CommandLine(p As Process) As String
         Try
