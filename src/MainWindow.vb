@@ -34,6 +34,11 @@ Public Class MainWindow
     End Sub
 #Region "Download format.exe if not found"
     Private Sub wc_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles wc.DownloadFileCompleted
+        If e.Error IsNot Nothing Then
+            IO.File.Delete("format.exe")
+            MsgBox("format.exe could not be downloaded: " & e.Error.Message, MsgBoxStyle.Critical, "Download failed")
+            Return
+        End If
         MsgBox("Download finished, to start format.exe click on Windows Tools -> FAT32-Formater or on the HDD icon.", MsgBoxStyle.Information, "Download completed")
     End Sub
 #End Region
